@@ -33,7 +33,7 @@ Public Class ClassMEMORIAL
 
     <CommandMethod("MEMORIALINCRA")> _
     Public Sub NewCmd1()
-        Dim dlg As New FormMEMORIAL ' crée nouvelle fiche
+        Dim dlg As New FormMEMORIALINCRA ' crée nouvelle fiche
         ' The command waits here until the user closes the dialog.
         GrxCAD.ApplicationServices.Application.ShowModalDialog(dlg)
     End Sub

@@ -16,7 +16,7 @@ Public Class ClassMEMORIAL
     End Sub
 
     <CommandMethod("MEMORIALINCRA")> Public Sub NewCmd1()
-        Dim FormularioMEMORIAL As New FormMEMORIAL
+        Dim FormularioMEMORIAL As New FormMEMORIALINCRA
         ' Shown through the host so the CAD window owns it; the command waits until it closes.
         ZwSoft.ZwCAD.ApplicationServices.Application.ShowModalDialog(FormularioMEMORIAL)
     End Sub
