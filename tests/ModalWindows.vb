@@ -1,6 +1,6 @@
 ''' <summary>
-''' Answers the modal windows that the code under test opens: each window that shows takes the next
-''' action, which must close it.
+''' Answers the modal windows that the code under test opens: each new innermost window takes the
+''' next action, which must close it. A window left open fails the test instead of hanging it.
 ''' </summary>
 Public Class ModalWindows
     Implements IDisposable
@@ -8,6 +8,8 @@ Public Class ModalWindows
     Private ReadOnly Actions As Queue(Of Action(Of Form))
     Private ReadOnly Answered As New List(Of Form)
     Private WithEvents Poll As New Timer With {.Interval = 50, .Enabled = True}
+    Private Waited As Integer
+    Private Failure As Exception
 
     Public Sub New(ParamArray answers() As Action(Of Form))
         Actions = New Queue(Of Action(Of Form))(answers)
@@ -23,15 +25,28 @@ Public Class ModalWindows
     End Property
 
     Private Sub Poll_Tick(sender As Object, e As EventArgs) Handles Poll.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Visible AndAlso f.Modal AndAlso Not Answered.Contains(f) AndAlso Actions.Count > 0 Then
-                Answered.Add(f)
-                Actions.Dequeue()(f)
+        Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+        If top Is Nothing Then Return
+        If Not Answered.Contains(top) AndAlso Actions.Count > 0 Then
+            Answered.Add(top)
+            Waited = 0
+            Try
+                Actions.Dequeue()(top)
+            Catch ex As Exception
+                Failure = ex
+                top.Close()
+            End Try
+        Else
+            Waited += 1
+            If Waited > 40 Then
+                Failure = New InvalidOperationException("Window left open: " & top.Text)
+                top.Close()
             End If
-        Next
+        End If
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Poll.Dispose()
+        If Failure IsNot Nothing Then Throw New InvalidOperationException("A modal window failed", Failure)
     End Sub
 End Class

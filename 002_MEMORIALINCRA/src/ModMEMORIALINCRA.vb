@@ -1,4 +1,4 @@
-Module ModMEMORIALINCRA
+Public Module ModMEMORIALINCRA
     Public XCPJ, LINHA As String
     Public K_MICREG, K_MEMREG As Microsoft.Win32.RegistryKey
     Public FLAGOK As Boolean
