@@ -857,7 +857,7 @@ Partial Public Class FormCONVUTMGEO
         XLONGITUDEDEC = (XLONGG_YSG2 + (XLONGM_YSG2 / 60.0#) + (XLONGS_YSG2 / 3600.0#)) * SINAL_YSG1
 
         Dim XControlCM As Integer
-        XControlCM = Fix(XLONGITUDEDEC / 6.0#) * 6 + 3
+        XControlCM = Int(XLONGITUDEDEC / 6.0#) * 6 + 3
 
         Dim Q_999656 As Double
         Q_999656 = 0.9996
