@@ -6,7 +6,6 @@ Public Class ModalWindows
     Implements IDisposable
 
     Private ReadOnly Actions As Queue(Of Action(Of Form))
-    Private ReadOnly Answered As New List(Of Form)
     Private WithEvents Poll As New Timer With {.Interval = 50, .Enabled = True}
     Private Waited As Integer
     Private Failure As Exception
@@ -18,17 +17,13 @@ Public Class ModalWindows
     ''' <summary>
     ''' The windows answered so far, in the order they showed.
     ''' </summary>
-    Public ReadOnly Property Seen As List(Of Form)
-        Get
-            Return Answered
-        End Get
-    End Property
+    Public ReadOnly Seen As New List(Of Form)
 
     Private Sub Poll_Tick(sender As Object, e As EventArgs) Handles Poll.Tick
         Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
         If top Is Nothing Then Return
-        If Not Answered.Contains(top) AndAlso Actions.Count > 0 Then
-            Answered.Add(top)
+        If Not Seen.Contains(top) AndAlso Actions.Count > 0 Then
+            Seen.Add(top)
             Waited = 0
             Try
                 Actions.Dequeue()(top)
