@@ -5,8 +5,6 @@
 Module Example
     Sub Main()
         XDRV = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\"
-        ' The program's registry key, which its installer creates.
-        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MICREG).Close()
 
         Using dlg As New FormPARCELASIGEF
             dlg.ShowDialog()

@@ -70,9 +70,12 @@ Public Class ConverterTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub SairSavesTipo0AndCloses()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub SairSavesTipo0AndCloses(keyExists As Boolean)
         SaveTipo(2)
+        If Not keyExists Then Registry.CurrentUser.DeleteSubKeyTree(MICREG)
         Using form As FormCONVUTMGEO = OpenForm()
             form.CMDSAIR.PerformClick()
             Assert.False(form.Visible)

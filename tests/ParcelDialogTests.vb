@@ -28,7 +28,14 @@ Public Class ParcelDialogTests
         Directory.Delete(Drv, True)
     End Sub
 
+    ''' <summary>
+    ''' Nothing deletes the program's key, as on a first run.
+    ''' </summary>
     Private Shared Sub SaveCode(code As String)
+        If code Is Nothing Then
+            Registry.CurrentUser.DeleteSubKeyTree(MICREG, False)
+            Return
+        End If
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(MICREG)
             key.SetValue("XCODIGO", code)
         End Using
@@ -116,6 +123,7 @@ Public Class ParcelDialogTests
     <Theory>
     <InlineData(Known, Known)>
     <InlineData("", BuiltIn)>
+    <InlineData(Nothing, BuiltIn)>
     Public Sub LoadRestoresTheSavedCodeAndKeepsConsultarOff(saved As String, shown As String)
         SaveCode(saved)
         Dim code As String = Nothing, consultar As Boolean = True

@@ -13,8 +13,9 @@ Imports Autodesk.AutoCAD.Geometry
 Public Class FormPARCELASIGEF
 
     Private Sub FormPARCELASIGEF_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Loads the last code saved under MICREG. An empty value falls back to the built-in code.
-        K_MICREG = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(MICREG)
+        ' Loads the last code saved under MICREG, creating the key on a first run. An empty value falls
+        ' back to the built-in code.
+        K_MICREG = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MICREG)
         XCODIGO = K_MICREG.GetValue("XCODIGO", "").ToString()
         K_MICREG.Close()
         If XCODIGO = "" Then XCODIGO = "0163e50d-40bb-449c-9758-dbd23de9b7a8"

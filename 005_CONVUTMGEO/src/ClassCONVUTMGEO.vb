@@ -18,8 +18,6 @@ Public Class ClassCONVUTMGEO
     ''' indicated point the form opens again with it; a marked point is drawn and ends the command.
     ''' </summary>
     <CommandMethod("CONVUTMGEO")> Public Sub NewCmd1()
-        ' The program's registry key, which its installer creates.
-        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MICREG).Close()
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
         Do
             Application.ShowModalDialog(New FormCONVUTMGEO)

@@ -940,11 +940,11 @@ Partial Public Class FormCONVUTMGEO
     End Sub
 
     ''' <summary>
-    ''' The HKCU subkey named by MICREG must already exist, because OpenSubKey returns Nothing
-    ''' otherwise. Missing X and Y values fall back to "123" and "456".
+    ''' The HKCU subkey named by MICREG is created on a first run. Missing X and Y values fall back
+    ''' to "123" and "456".
     ''' </summary>
     Private Sub LE_VAR_REGX()
-        K_MICREG = Registry.CurrentUser.OpenSubKey(MICREG)
+        K_MICREG = Registry.CurrentUser.CreateSubKey(MICREG)
         XTIPO = K_MICREG.GetValue("VXTIPO")
         XUTMX = K_MICREG.GetValue("VXUTMX", "123").ToString()
         XUTMY = K_MICREG.GetValue("VXUTMY", "456").ToString()
