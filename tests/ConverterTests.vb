@@ -47,6 +47,24 @@ Public Class ConverterTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Zero whole degrees, the equator itself and an empty minutes box (read as 0), against an
+    ''' independent transverse Mercator series.
+    ''' </summary>
+    <Theory>
+    <InlineData("0", "30", "0", "576109.161", "9944730.998")>
+    <InlineData("0", "0", "0", "576112.040", "10000000.000")>
+    <InlineData("5", "", "29.430", "575823.370", "9446392.540")>
+    Public Sub GeographicToUtmReadsTheLatitudeAsTyped(degrees As String, minutes As String, seconds As String, x As String, y As String)
+        Using form As FormCONVUTMGEO = OpenForm()
+            form.TXTLAG.Text = degrees
+            form.TXTLAM.Text = minutes
+            form.TXTLAS.Text = seconds
+            form.CMDCALCULA.PerformClick()
+            Assert.Equal({x, y}, {form.TXTUTMX.Text, form.TXTUTMY.Text})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub UtmToGeographicOnTheSampleWithConvergenceAndScaleFactorAboutTheChosenMeridian()
         Using form As FormCONVUTMGEO = OpenForm()
@@ -56,6 +74,9 @@ Public Class ConverterTests
             Assert.Equal({"22", "52", "31.358", "S"}, {form.TXTLAG.Text, form.TXTLAM.Text, form.TXTLAS.Text, form.ComboBox6.Text})
             Assert.Contains("Convergência Meridiana = -0°59'37.687""", form.RTCONV.Text)
             Assert.Contains("Fator de Escala K = 1.00044523", form.RTCONV.Text)
+            form.TXTUTMY.Text = "10000000"
+            form.CMDCALCULA.PerformClick()
+            Assert.Equal({"42", "38", "36.403", "0", "0", "00.000"}, {form.TXTLOG.Text, form.TXTLOM.Text, form.TXTLOS.Text, form.TXTLAG.Text, form.TXTLAM.Text, form.TXTLAS.Text})
         End Using
     End Sub
 

@@ -564,9 +564,9 @@ Partial Public Class FormCONVUTMGEO
         End If
 
         'Longitude    'Get Degrees, Minutes and Seconds from the txt fields
-        degE = TXTLOG.Text
+        degE = Val(TXTLOG.Text)
         degE = degE * SGN
-        minE = TXTLOM.Text
+        minE = Val(TXTLOM.Text)
         secE = Val(TXTLOS.Text)
 
         'Latitude
@@ -575,15 +575,15 @@ Partial Public Class FormCONVUTMGEO
         If ComboBox6.Text = "S" Then
             NS = -1
         End If
-        degF = TXTLAG.Text
+        degF = Val(TXTLAG.Text)
         degF = degF * NS
-        minF = TXTLAM.Text
+        minF = Val(TXTLAM.Text)
         secF = Val(TXTLAS.Text)
 
         ' Example: 5 deg 2' 29.430" S gives -(5 + 2/60 + 29.43/3600) = -5.041508. 38 deg 18'
         ' 57.660" W gives -38.316017.
-        LAT = (Math.Abs(degF) + (minF / 60.0# + secF / 3600.0#)) * Math.Sign(degF)
-        LON = (Math.Abs(degE) + (minE / 60.0# + secE / 3600.0#)) * Math.Sign(degE)
+        LAT = (Math.Abs(degF) + (minF / 60.0# + secF / 3600.0#)) * NS
+        LON = (Math.Abs(degE) + (minE / 60.0# + secE / 3600.0#)) * SGN
 
         Dim XLONGDEC, XLATDEC As Double
         XLONGDEC = LON
@@ -720,7 +720,7 @@ Partial Public Class FormCONVUTMGEO
         ZETA = ZETAPrime + ReducedConstant2 * Math.Cos(2.0# * ZXIPrime) * Math.Sinh(2.0# * ZETAPrime) + _
             ReducedConstant4 * Math.Cos(4.0# * ZXIPrime) * Math.Sinh(4.0# * ZETAPrime) + ReducedConstant6 * Math.Cos(6.0# * ZXIPrime) * Math.Sinh(6.0# * ZETAPrime) + _
             ReducedConstant8 * Math.Cos(8.0# * ZXIPrime) * Math.Sinh(8.0# * ZETAPrime) + ReducedConstant10 * Math.Cos(10.0# * ZXIPrime) * Math.Sinh(10.0# * ZETAPrime) + _
-            ReducedConstant12 * Math.Cos(12.0# * ZXIPrime) * Math.Sinh(12.0# * ZETAPrime) + ReducedConstant12 * Math.Cos(14.0# * ZXIPrime) * Math.Sinh(14.0# * ZETAPrime)
+            ReducedConstant12 * Math.Cos(12.0# * ZXIPrime) * Math.Sinh(12.0# * ZETAPrime) + ReducedConstant14 * Math.Cos(14.0# * ZXIPrime) * Math.Sinh(14.0# * ZETAPrime)
 
         Dim ZEasting, ZNorthing As Double
         Dim XUTMYR, XUTMXR As Double
@@ -1115,8 +1115,8 @@ Partial Public Class FormCONVUTMGEO
         'Return:  The Result
         'Initialize
         Dim TName As Double
-        ' For a nonzero x this equals 1/2 * ln((1+x)/(1-x)).
-        TName = Math.Log((1.0# / value + 1.0#) / (1.0# / value - 1.0#)) / 2.0#
+        ' 1/2 * ln((1+x)/(1-x)), which is 0 for x = 0.
+        TName = Math.Log((1.0# + value) / (1.0# - value)) / 2.0#
 
         ATanH = TName
     End Function
