@@ -36,6 +36,7 @@ Public Class ClassMEMORIAL
         Dim dlg As New FormMEMORIALINCRA ' crée nouvelle fiche
         ' The command waits here until the user closes the dialog.
         GrxCAD.ApplicationServices.Application.ShowModalDialog(dlg)
+        dlg.Dispose()
     End Sub
 
 End Class

@@ -19,6 +19,7 @@ Public Class ClassMEMORIAL
         Dim FormularioMEMORIAL As New FormMEMORIALINCRA
         ' Shown through the host so the CAD window owns it; the command waits until it closes.
         ZwSoft.ZwCAD.ApplicationServices.Application.ShowModalDialog(FormularioMEMORIAL)
+        FormularioMEMORIAL.Dispose()
     End Sub
 
 End Class

@@ -20,7 +20,9 @@ Public Class ClassCONVUTMGEO
     <CommandMethod("CONVUTMGEO")> Public Sub NewCmd1()
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
         Do
-            Application.ShowModalDialog(New FormCONVUTMGEO)
+            Using form As New FormCONVUTMGEO
+                Application.ShowModalDialog(form)
+            End Using
             Dim pt As Point3d
             Select Case XTIPO
                 Case 1
