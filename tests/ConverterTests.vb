@@ -5,7 +5,7 @@ Imports System.Threading
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 6 to 9: FormCONVUTMGEO on its own samples, and the CONVUTMGEO command in the stand-in CAD.
+''' FormCONVUTMGEO on its own samples, and the CONVUTMGEO command in the stand-in CAD.
 ''' The form writes numbers in the current culture, fixed here so that they read "0.000".
 ''' </summary>
 Public Class ConverterTests

@@ -3,7 +3,7 @@ Imports System.IO
 Public Class MemorialCommandTests
 
     ''' <summary>
-    ''' Jobs 1 and 2: the stand-in CAD loads each version and runs its MEMORIALINCRA command, which
+    ''' The stand-in CAD loads each version and runs its MEMORIALINCRA command, which
     ''' shows the memorial window modally and returns once it is closed.
     ''' </summary>
     <Theory>

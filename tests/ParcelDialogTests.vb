@@ -2,7 +2,7 @@ Imports System.IO
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 3 to 5: the SIGEF parcel dialogs as their caller uses them, with XDRV on a folder whose SIGEF\
+''' The SIGEF parcel dialogs as their caller uses them, with XDRV on a folder whose SIGEF\
 ''' holds the stand-in CONSULTASIGEF.EXE and its parcels.
 ''' </summary>
 Public Class ParcelDialogTests
