@@ -225,7 +225,7 @@ Partial Public Class FormCONVUTMGEO
             VVNS = ComboBox4.Text
             VVEW = ComboBox3.Text
             ' Val turns non-numeric UTM text into 0 rather than throwing.
-            CALCULA_UTMGEO(IDATUM, Val(TXTUTMY.Text), Val(TXTUTMX.Text), CInt(Fix(Val(ComboBox7.Text))), VVNS, VVEW)
+            CALCULA_UTMGEO(IDATUM, Val(TXTUTMY.Text), Val(TXTUTMX.Text), Fix(Val(ComboBox7.Text)), VVNS, VVEW)
             ' This relies on VVLATDEC and VVLONDEC having just been set by CALCULA_UTMGEO. VVNS
             ' and VVEW must be exactly "N"/"S" and "E"/"W".
             CALCULA_CONVERGENCIA_FATORDEESCALA(VVLATDEC, VVLONDEC, VVNS, VVEW)
@@ -244,18 +244,12 @@ Partial Public Class FormCONVUTMGEO
     Private Sub CALCULA_UTMGEO(ByVal XIDATUM As Integer, ByVal XUTMN As Double, ByVal XUTME As Double, ByVal XMC As Integer, ByVal XNS As String, ByVal XEW As String)
 
         'Initialize
-        Dim XUTMXR, XUTMYR As Double
         Dim MC As Integer
         Dim LONGITUDE, LATITUDE As Double
 
-        XUTMXR = XUTME
-        XUTMYR = XUTMN
         MC = XMC
         If XEW = "W" Then
             MC = MC * -1
-        End If
-        If XEW = "E" Then
-            MC = MC
         End If
 
         Dim ESTNO As Integer
@@ -269,9 +263,6 @@ Partial Public Class FormCONVUTMGEO
 
         Dim XSemimajorAxis As Double
         Dim XSemiminorAxis As Double
-        Dim ZSemimajorAxis As Double
-        Dim ZSemiminorAxis As Double
-        Dim A_SAxis, B_SAxis As Double
         ' Branch indices follow the XLDATUM order from Load. An index outside 0 to 3, such as -1
         ' when ComboBox2 text matches no item, leaves both axes at zero and makes every result
         ' NaN.
@@ -292,36 +283,28 @@ Partial Public Class FormCONVUTMGEO
             XSemiminorAxis = 6356752.31414036#
         End If
 
-        ZSemimajorAxis = XSemimajorAxis
-        ZSemiminorAxis = XSemiminorAxis
-        A_SAxis = XSemimajorAxis
-        B_SAxis = XSemiminorAxis
-
-        Dim ZEccentricityE, ZEccentricitySquared As Double
-        Dim ZEccentricityEPrimeSquared As Double
+        Dim ZEccentricityE As Double
 
         ' e = sqrt(1 - (b/a)^2). For WGS-84, b/a = 0.9966472, so e is about 0.0818192.
-        ZEccentricityE = Math.Sqrt(1.0# - Math.Pow(ZSemiminorAxis / ZSemimajorAxis, 2.0#))
-        ZEccentricitySquared = ZEccentricityE
+        ZEccentricityE = Math.Sqrt(1.0# - Math.Pow(XSemiminorAxis / XSemimajorAxis, 2.0#))
 
-        Dim ZQ_999656 As Double
+        Dim ZScaleFactorK0 As Double
         Dim ZE0 As Double
-        Dim ZSIGMA0, ZReducedFactor0 As Double
+        Dim ZXI, ZReducedFactor0 As Double
         Dim ZThirdFlatteningN As Double
 
-        ZEccentricityEPrimeSquared = (1.0# - Math.Sqrt(1.0# - ZEccentricityE * ZEccentricityE)) / (1.0# + Math.Sqrt(1.0# - ZEccentricityE * ZEccentricityE))
-        ZQ_999656 = 0.9996
+        ZScaleFactorK0 = 0.9996
 
         ZE0 = 500000.0#
 
         ' Third flattening n = (a - b) / (a + b). For WGS-84: 21384.686 / 12734889.314 = about
         ' 0.0016792.
-        ZThirdFlatteningN = (ZSemimajorAxis - ZSemiminorAxis) / (ZSemimajorAxis + ZSemiminorAxis)
+        ZThirdFlatteningN = (XSemimajorAxis - XSemiminorAxis) / (XSemimajorAxis + XSemiminorAxis)
 
 
         ' Rectifying radius A = a/(1+n) * (1 + n^2/4 + n^4/64 + n^6/256 + 25n^8/16384 +
         ' 49n^10/65536). For WGS-84 it is about 6367449.146 m.
-        ZReducedFactor0 = ZSemimajorAxis / (1.0# + ZThirdFlatteningN) * (1.0# + 0.25 * Math.Pow(ZThirdFlatteningN, 2.0#) + 0.015625 * Math.Pow(ZThirdFlatteningN, 4.0#) + _
+        ZReducedFactor0 = XSemimajorAxis / (1.0# + ZThirdFlatteningN) * (1.0# + 0.25 * Math.Pow(ZThirdFlatteningN, 2.0#) + 0.015625 * Math.Pow(ZThirdFlatteningN, 4.0#) + _
             0.00390625 * Math.Pow(ZThirdFlatteningN, 6.0#) + 0.00152587890625 * Math.Pow(ZThirdFlatteningN, 8.0#) + 0.0007476806640625 * Math.Pow(ZThirdFlatteningN, 10.0#))
 
 
@@ -365,136 +348,131 @@ Partial Public Class FormCONVUTMGEO
         ZReducedConstant14 = 0.03973552796306703 * Math.Pow(ZThirdFlatteningN, 7.0#) - 0.03993272440972094 * Math.Pow(ZThirdFlatteningN, 8.0#) - _
             0.23917275861375797 * Math.Pow(ZThirdFlatteningN, 9.0#) + 0.34215442318796035 * Math.Pow(ZThirdFlatteningN, 10.0#)
 
-        ' // Calculate ZSIGMA
+        ' // Calculate ZXI
         If ESTNO = 1 Then
             ' xi = northing / (k0 * A). In the south the distance runs from the 10000000 false
             ' northing. Example on WGS-84 with Y = 7468000 S: 2532000 / (0.9996 * 6367449.146) =
             ' about 0.39781.
-            ZSIGMA0 = XUTMYR / (ZQ_999656 * ZReducedFactor0)
+            ZXI = XUTMN / (ZScaleFactorK0 * ZReducedFactor0)
         Else
-            ZSIGMA0 = (10000000.0# - XUTMYR) / (ZQ_999656 * ZReducedFactor0)
+            ZXI = (10000000.0# - XUTMN) / (ZScaleFactorK0 * ZReducedFactor0)
         End If
 
 
-        Dim ZDeltaE As Double
+        Dim ZETA As Double
         ' eta = (easting - 500000) / (k0 * A). Example: X = 762300 gives 262300 / 6364902.2 =
         ' about 0.041210.
-        ZDeltaE = (XUTMXR - ZE0) / (ZQ_999656 * ZReducedFactor0)
+        ZETA = (XUTME - ZE0) / (ZScaleFactorK0 * ZReducedFactor0)
 
 
         ' // First compute the latitude PHI-Prime
-        Dim ZSIGMA, ZDeltaE_Prime As Double
+        Dim ZXIPrime, ZETAPrime As Double
         ' Subtracting the beta series turns xi and eta into xi' and eta' on the sphere. Each term
         ' uses the uncorrected xi and eta.
-        ZSIGMA = ZSIGMA0 - (ZReducedConstant2 * Math.Sin(2.0# * ZSIGMA0) * Math.Cosh(2.0# * ZDeltaE) + _
-            ZReducedConstant4 * Math.Sin(4.0# * ZSIGMA0) * Math.Cosh(4.0# * ZDeltaE) + ZReducedConstant6 * Math.Sin(6.0# * ZSIGMA0) * Math.Cosh(6.0# * ZDeltaE) + _
-            ZReducedConstant8 * Math.Sin(8.0# * ZSIGMA0) * Math.Cosh(8.0# * ZDeltaE) + ZReducedConstant10 * Math.Sin(10.0# * ZSIGMA0) * Math.Cosh(10.0# * ZDeltaE) + _
-            ZReducedConstant12 * Math.Sin(12.0# * ZSIGMA0) * Math.Cosh(12.0# * ZDeltaE) + ZReducedConstant14 * Math.Sin(14.0# * ZSIGMA0) * Math.Cosh(14.0# * ZDeltaE))
+        ZXIPrime = ZXI - (ZReducedConstant2 * Math.Sin(2.0# * ZXI) * Math.Cosh(2.0# * ZETA) + _
+            ZReducedConstant4 * Math.Sin(4.0# * ZXI) * Math.Cosh(4.0# * ZETA) + ZReducedConstant6 * Math.Sin(6.0# * ZXI) * Math.Cosh(6.0# * ZETA) + _
+            ZReducedConstant8 * Math.Sin(8.0# * ZXI) * Math.Cosh(8.0# * ZETA) + ZReducedConstant10 * Math.Sin(10.0# * ZXI) * Math.Cosh(10.0# * ZETA) + _
+            ZReducedConstant12 * Math.Sin(12.0# * ZXI) * Math.Cosh(12.0# * ZETA) + ZReducedConstant14 * Math.Sin(14.0# * ZXI) * Math.Cosh(14.0# * ZETA))
 
-        ZDeltaE_Prime = ZDeltaE - (ZReducedConstant2 * Math.Cos(2.0# * ZSIGMA0) * Math.Sinh(2.0# * ZDeltaE) + _
-            ZReducedConstant4 * Math.Cos(4.0# * ZSIGMA0) * Math.Sinh(4.0# * ZDeltaE) + ZReducedConstant6 * Math.Cos(6.0# * ZSIGMA0) * Math.Sinh(6.0# * ZDeltaE) + _
-            ZReducedConstant8 * Math.Cos(8.0# * ZSIGMA0) * Math.Sinh(8.0# * ZDeltaE) + ZReducedConstant10 * Math.Cos(10.0# * ZSIGMA0) * Math.Sinh(10.0# * ZDeltaE) + _
-            ZReducedConstant12 * Math.Cos(12.0# * ZSIGMA0) * Math.Sinh(12.0# * ZDeltaE) + ZReducedConstant14 * Math.Cos(14.0# * ZSIGMA0) * Math.Sinh(14.0# * ZDeltaE))
+        ZETAPrime = ZETA - (ZReducedConstant2 * Math.Cos(2.0# * ZXI) * Math.Sinh(2.0# * ZETA) + _
+            ZReducedConstant4 * Math.Cos(4.0# * ZXI) * Math.Sinh(4.0# * ZETA) + ZReducedConstant6 * Math.Cos(6.0# * ZXI) * Math.Sinh(6.0# * ZETA) + _
+            ZReducedConstant8 * Math.Cos(8.0# * ZXI) * Math.Sinh(8.0# * ZETA) + ZReducedConstant10 * Math.Cos(10.0# * ZXI) * Math.Sinh(10.0# * ZETA) + _
+            ZReducedConstant12 * Math.Cos(12.0# * ZXI) * Math.Sinh(12.0# * ZETA) + ZReducedConstant14 * Math.Cos(14.0# * ZXI) * Math.Sinh(14.0# * ZETA))
 
-        Dim ZPSI As Double
+        Dim ZTanConformal As Double
         ' tau' = sin(xi') / sqrt(sinh^2(eta') + cos^2(xi')), the tangent of the conformal
         ' latitude, still signed.
-        ZPSI = Math.Sin(ZSIGMA) / Math.Sqrt(Math.Pow(Math.Sinh(ZDeltaE_Prime), 2.0#) + Math.Pow(Math.Cos(ZSIGMA), 2.0#))
+        ZTanConformal = Math.Sin(ZXIPrime) / Math.Sqrt(Math.Pow(Math.Sinh(ZETAPrime), 2.0#) + Math.Pow(Math.Cos(ZXIPrime), 2.0#))
 
         Dim ZLAMBDA_ZLC As Double
         ' Atan keeps the offset from the central meridian within -90 to +90 degrees. With the
         ' example values it is about atan(0.0412 / 0.9219) = 2.56 degrees before unit conversion.
-        ZLAMBDA_ZLC = Math.Atan(Math.Sinh(ZDeltaE_Prime) / Math.Cos(ZSIGMA))
+        ZLAMBDA_ZLC = Math.Atan(Math.Sinh(ZETAPrime) / Math.Cos(ZXIPrime))
 
         Dim PSI0, PSI1, PSI2, PSI3, PSI4, PSI5, PSI6 As Double
         Dim PSI0_Pr, PSI1_Pr, PSI2_Pr, PSI3_Pr, PSI4_Pr, PSI5_Pr As Double
-        Dim XQLambdaLc As Double
+        Dim ZNewtonResidual As Double
 
-        PSI0 = ZPSI
+        PSI0 = ZTanConformal
         ' Newton iteration solves for tau = tan(latitude) from tau' = tan(conformal latitude),
         ' with sigma = sinh(e*atanh(e*tau/sqrt(1+tau^2))) and tau' = tau*sqrt(1+sigma^2) -
-        ' sigma*sqrt(1+tau^2). There are seven fixed steps (PSI1 to PSI6, then PSI8) with no
+        ' sigma*sqrt(1+tau^2). There are seven fixed steps (PSI1 to PSI7) with no
         ' convergence test, and the first guess is tau' itself.
         PSI0_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI0 / Math.Sqrt(1.0# + Math.Pow(PSI0, 2.0#))))
-        XQLambdaLc = PSI0 * Math.Sqrt(1.0# + Math.Pow(PSI0_Pr, 2.0#)) - PSI0_Pr * Math.Sqrt(1.0# + Math.Pow(PSI0, 2.0#)) - ZPSI
-        PSI1 = PSI0 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI0_Pr, 2.0#)) * (1.0# + Math.Pow(PSI0, 2.0#))) - PSI0_Pr * PSI0) * _
+        ZNewtonResidual = PSI0 * Math.Sqrt(1.0# + Math.Pow(PSI0_Pr, 2.0#)) - PSI0_Pr * Math.Sqrt(1.0# + Math.Pow(PSI0, 2.0#)) - ZTanConformal
+        PSI1 = PSI0 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI0_Pr, 2.0#)) * (1.0# + Math.Pow(PSI0, 2.0#))) - PSI0_Pr * PSI0) * _
             (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI0, 2.0#)) / _
             (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI0, 2.0#)))
 
         PSI1_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI1 / Math.Sqrt(1.0# + Math.Pow(PSI1, 2.0#))))
-        XQLambdaLc = PSI1 * Math.Sqrt(1.0# + Math.Pow(PSI1_Pr, 2.0#)) - PSI1_Pr * Math.Sqrt(1.0# + Math.Pow(PSI1, 2.0#)) - ZPSI
+        ZNewtonResidual = PSI1 * Math.Sqrt(1.0# + Math.Pow(PSI1_Pr, 2.0#)) - PSI1_Pr * Math.Sqrt(1.0# + Math.Pow(PSI1, 2.0#)) - ZTanConformal
 
-        PSI2 = PSI1 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI1_Pr, 2.0#)) * (1.0# + Math.Pow(PSI1, 2.0#))) - PSI1_Pr * PSI1) * _
+        PSI2 = PSI1 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI1_Pr, 2.0#)) * (1.0# + Math.Pow(PSI1, 2.0#))) - PSI1_Pr * PSI1) * _
             (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI1, 2.0#)) / _
             (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI1, 2.0#)))
 
         PSI2_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI2 / Math.Sqrt(1.0# + Math.Pow(PSI2, 2.0#))))
-        XQLambdaLc = PSI2 * Math.Sqrt(1.0# + Math.Pow(PSI2_Pr, 2.0#)) - PSI2_Pr * Math.Sqrt(1.0# + Math.Pow(PSI2, 2.0#)) - ZPSI
+        ZNewtonResidual = PSI2 * Math.Sqrt(1.0# + Math.Pow(PSI2_Pr, 2.0#)) - PSI2_Pr * Math.Sqrt(1.0# + Math.Pow(PSI2, 2.0#)) - ZTanConformal
 
-        PSI3 = PSI2 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI2_Pr, 2.0#)) * (1.0# + Math.Pow(PSI2, 2.0#))) - PSI2_Pr * PSI2) * _
+        PSI3 = PSI2 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI2_Pr, 2.0#)) * (1.0# + Math.Pow(PSI2, 2.0#))) - PSI2_Pr * PSI2) * _
             (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI2, 2.0#)) / _
             (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI2, 2.0#)))
 
         PSI3_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI3 / Math.Sqrt(1.0# + Math.Pow(PSI3, 2.0#))))
-        XQLambdaLc = PSI3 * Math.Sqrt(1.0# + Math.Pow(PSI3_Pr, 2.0#)) - PSI3_Pr * Math.Sqrt(1.0# + Math.Pow(PSI3, 2.0#)) - ZPSI
+        ZNewtonResidual = PSI3 * Math.Sqrt(1.0# + Math.Pow(PSI3_Pr, 2.0#)) - PSI3_Pr * Math.Sqrt(1.0# + Math.Pow(PSI3, 2.0#)) - ZTanConformal
 
-        PSI4 = PSI3 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI3_Pr, 2.0#)) * (1.0# + Math.Pow(PSI3, 2.0#))) - PSI3_Pr * PSI3) * _
+        PSI4 = PSI3 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI3_Pr, 2.0#)) * (1.0# + Math.Pow(PSI3, 2.0#))) - PSI3_Pr * PSI3) * _
             (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI3, 2.0#)) / _
             (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI3, 2.0#)))
 
         PSI4_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI4 / Math.Sqrt(1.0# + Math.Pow(PSI4, 2.0#))))
-        XQLambdaLc = PSI4 * Math.Sqrt(1.0# + Math.Pow(PSI4_Pr, 2.0#)) - PSI4_Pr * Math.Sqrt(1.0# + Math.Pow(PSI4, 2.0#)) - ZPSI
+        ZNewtonResidual = PSI4 * Math.Sqrt(1.0# + Math.Pow(PSI4_Pr, 2.0#)) - PSI4_Pr * Math.Sqrt(1.0# + Math.Pow(PSI4, 2.0#)) - ZTanConformal
 
-        PSI5 = PSI4 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI4_Pr, 2.0#)) * (1.0# + Math.Pow(PSI4, 2.0#))) - PSI4_Pr * PSI4) * _
+        PSI5 = PSI4 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI4_Pr, 2.0#)) * (1.0# + Math.Pow(PSI4, 2.0#))) - PSI4_Pr * PSI4) * _
             (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI4, 2.0#)) / _
             (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI4, 2.0#)))
 
         PSI5_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI5 / Math.Sqrt(1.0# + Math.Pow(PSI5, 2.0#))))
-        XQLambdaLc = PSI5 * Math.Sqrt(1.0# + Math.Pow(PSI5_Pr, 2.0#)) - PSI5_Pr * Math.Sqrt(1.0# + Math.Pow(PSI5, 2.0#)) - ZPSI
+        ZNewtonResidual = PSI5 * Math.Sqrt(1.0# + Math.Pow(PSI5_Pr, 2.0#)) - PSI5_Pr * Math.Sqrt(1.0# + Math.Pow(PSI5, 2.0#)) - ZTanConformal
 
-        PSI6 = PSI5 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI5_Pr, 2.0#)) * (1.0# + Math.Pow(PSI5, 2.0#))) - PSI5_Pr * PSI5) * _
+        PSI6 = PSI5 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI5_Pr, 2.0#)) * (1.0# + Math.Pow(PSI5, 2.0#))) - PSI5_Pr * PSI5) * _
             (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI5, 2.0#)) / _
             (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI5, 2.0#)))
 
-        Dim A As Double
-        A = ZLAMBDA_ZLC * 180.0# / PI
+        Dim LAMBDA As Double
+        LAMBDA = ZLAMBDA_ZLC * 180.0# / PI
 
-        Dim PSI7, PSI7_Pr, PSI8 As Double
-        ' PSI7 is only a copy of PSI6, so the last Newton step below works on the same value.
-        PSI7 = PSI6
-        PSI7_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI7 / Math.Sqrt(1.0# + Math.Pow(PSI7, 2.0#))))
-        XQLambdaLc = PSI7 * Math.Sqrt(1.0# + Math.Pow(PSI7_Pr, 2.0#)) - PSI7_Pr * Math.Sqrt(1.0# + Math.Pow(PSI7, 2.0#)) - ZPSI
+        Dim PSI6_Pr, PSI7 As Double
+        PSI6_Pr = Math.Sinh(ZEccentricityE * ATanH(ZEccentricityE * PSI6 / Math.Sqrt(1.0# + Math.Pow(PSI6, 2.0#))))
+        ZNewtonResidual = PSI6 * Math.Sqrt(1.0# + Math.Pow(PSI6_Pr, 2.0#)) - PSI6_Pr * Math.Sqrt(1.0# + Math.Pow(PSI6, 2.0#)) - ZTanConformal
 
-        PSI8 = PSI7 - XQLambdaLc / ((Math.Sqrt((1.0# + Math.Pow(PSI7_Pr, 2.0#)) * (1.0# + Math.Pow(PSI7, 2.0#))) - PSI7_Pr * PSI7) * _
-            (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI7, 2.0#)) / _
-            (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI7, 2.0#)))
+        PSI7 = PSI6 - ZNewtonResidual / ((Math.Sqrt((1.0# + Math.Pow(PSI6_Pr, 2.0#)) * (1.0# + Math.Pow(PSI6, 2.0#))) - PSI6_Pr * PSI6) * _
+            (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Sqrt(1.0# + Math.Pow(PSI6, 2.0#)) / _
+            (1.0# + (1.0# - Math.Pow(ZEccentricityE, 2.0#)) * Math.Pow(PSI6, 2.0#)))
 
 
-        Dim FIATANPSI8, FIATANPSI_ABS As Double
-        Dim LAMBDA, LAMBDA_RES As Double
+        Dim FIATANPSI7, FIATANPSI_ABS As Double
 
 
         ' Only the magnitude of the latitude is kept. The sign comes from the hemisphere chosen in
         ' ComboBox4, not from the series.
-        FIATANPSI8 = Math.Atan(PSI8) * 180.0# / PI
-        FIATANPSI_ABS = Math.Abs(FIATANPSI8)
+        FIATANPSI7 = Math.Atan(PSI7) * 180.0# / PI
+        FIATANPSI_ABS = Math.Abs(FIATANPSI7)
         If ESTNO = 1 Then 'NORTE
             LATITUDE = FIATANPSI_ABS
         Else 'SUL
             LATITUDE = -1.0# * FIATANPSI_ABS
         End If
 
-        LAMBDA = A
         ' Longitude = signed central meridian + offset. For example, -45 + 2.56 gives about
         ' -42.44.
-        LAMBDA_RES = MC + LAMBDA
-        LONGITUDE = LAMBDA_RES
+        LONGITUDE = MC + LAMBDA
 
         ' The flag only gates the TXTUTMX/TXTUTMY handlers, which this routine never writes.
         FLAGCALCULA = True
 
         '**************************************************************
-        Dim XLAT, XGLO As Double
+        Dim XLAT As Double
         XLAT = LONGITUDE
         ' Splits decimal degrees by truncation. Example: -42.44 gives 42, then 0.44 * 60 = 26.4
         ' gives 26, then 0.4 * 60 gives "24.000". Abs drops the sign, which is carried by the
@@ -504,9 +482,8 @@ Partial Public Class FormCONVUTMGEO
         TXTLOS.Text = Format(Math.Abs(((XLAT - Fix(XLAT)) * 60.0# - Fix((XLAT - Fix(XLAT)) * 60)) * 60.0#), "00.000")
         ' The output hemisphere boxes copy the letters chosen on the UTM side.
         ComboBox5.Text = ComboBox3.Text
-        XGLO = XLAT
 
-        VVLONDEC = XGLO
+        VVLONDEC = XLAT
         VVLONGMS1 = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & Chr(34) & " " & VVEW
         If VVEW = "W" Then
             VVLONGMS2 = "-" & TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & Chr(34) & " "
@@ -585,13 +562,9 @@ Partial Public Class FormCONVUTMGEO
         LAT = (Math.Abs(degF) + (minF / 60.0# + secF / 3600.0#)) * NS
         LON = (Math.Abs(degE) + (minE / 60.0# + secE / 3600.0#)) * SGN
 
-        Dim XLONGDEC, XLATDEC As Double
-        XLONGDEC = LON
-        XLATDEC = LAT
-
         Dim XLATABS, XLONABS, XLONSGN As Double
-        XLATABS = Math.Abs(XLATDEC)
-        XLONABS = Math.Abs(XLONGDEC)
+        XLATABS = Math.Abs(LAT)
+        XLONABS = Math.Abs(LON)
         XLONSGN = XLONABS * SGN
 
         ' *Fuso (zona UTM) e meridiano central
@@ -601,7 +574,7 @@ Partial Public Class FormCONVUTMGEO
             ' 32, so the meridian is 9.
             XLongZoneNo = Fix((180.0# + XLONSGN) / 6.0#) + 1
         Else
-            XLongZoneNo = CInt(Fix(Math.Abs(XLONSGN / 6.0#) + 31.0#))
+            XLongZoneNo = Fix(Math.Abs(XLONSGN / 6.0#) + 31.0#)
         End If
         CentralMeridian = 6 * XLongZoneNo - 183
 
@@ -618,8 +591,6 @@ Partial Public Class FormCONVUTMGEO
 
         Dim XSemimajorAxis As Double
         Dim XSemiminorAxis As Double
-        Dim ZSemimajorAxis As Double
-        Dim ZSemiminorAxis As Double
         If IDATUM = 0 Then '"SAD 1969"
             XSemimajorAxis = 6378160
             XSemiminorAxis = 6356774.71919531
@@ -637,14 +608,11 @@ Partial Public Class FormCONVUTMGEO
             XSemiminorAxis = 6356752.31414036#
         End If
 
-        ZSemimajorAxis = XSemimajorAxis
-        ZSemiminorAxis = XSemiminorAxis
-
-        Dim Q_999656 As Double
-        Q_999656 = 0.9996
+        Dim ScaleFactorK0 As Double
+        ScaleFactorK0 = 0.9996
 
         Dim ZEccentricityE As Double
-        ZEccentricityE = Math.Sqrt(1.0# - Math.Pow(ZSemiminorAxis / ZSemimajorAxis, 2.0#))
+        ZEccentricityE = Math.Sqrt(1.0# - Math.Pow(XSemiminorAxis / XSemimajorAxis, 2.0#))
 
         Dim ThirdFlattening, ReducedFactor0 As Double
         Dim ReducedConstant2, ReducedConstant4 As Double
@@ -652,8 +620,8 @@ Partial Public Class FormCONVUTMGEO
         Dim ReducedConstant10, ReducedConstant12 As Double
         Dim ReducedConstant14 As Double
 
-        ThirdFlattening = (ZSemimajorAxis - ZSemiminorAxis) / (ZSemimajorAxis + ZSemiminorAxis)
-        ReducedFactor0 = ZSemimajorAxis / (1.0# + ThirdFlattening) * (1.0# + 0.25 * Math.Pow(ThirdFlattening, 2.0#) + 0.015625 * Math.Pow(ThirdFlattening, 4.0#) + _
+        ThirdFlattening = (XSemimajorAxis - XSemiminorAxis) / (XSemimajorAxis + XSemiminorAxis)
+        ReducedFactor0 = XSemimajorAxis / (1.0# + ThirdFlattening) * (1.0# + 0.25 * Math.Pow(ThirdFlattening, 2.0#) + 0.015625 * Math.Pow(ThirdFlattening, 4.0#) + _
             0.00390625 * Math.Pow(ThirdFlattening, 6.0#) + 0.00152587890625 * Math.Pow(ThirdFlattening, 8.0#) + _
             0.0007476806640625 * Math.Pow(ThirdFlattening, 10.0#))
 
@@ -726,8 +694,8 @@ Partial Public Class FormCONVUTMGEO
         Dim XUTMYR, XUTMXR As Double
         ' Northing from the equator = k0 * A * xi, and the offset from the central meridian = k0 *
         ' A * eta.
-        ZEasting = Q_999656 * ReducedFactor0 * ZETA
-        ZNorthing = Q_999656 * ReducedFactor0 * ZXI
+        ZEasting = ScaleFactorK0 * ReducedFactor0 * ZETA
+        ZNorthing = ScaleFactorK0 * ReducedFactor0 * ZXI
 
         If NS = 1 Then
             XUTMYR = ZNorthing
@@ -804,13 +772,7 @@ Partial Public Class FormCONVUTMGEO
         If XXEW = "W" Then
             XLONDECIMAL = XLONDECIMAL * -1.0#
         End If
-        If XXEW = "E" Then
-            XLONDECIMAL = XLONDECIMAL
-        End If
 
-        If XXNS = "N" Then
-            XLATDECIMAL = XLATDECIMAL
-        End If
         If XXNS = "S" Then
             XLATDECIMAL = XLATDECIMAL * -1.0#
         End If
@@ -818,39 +780,31 @@ Partial Public Class FormCONVUTMGEO
         Dim SINAL_XSG1 As Double
         SINAL_XSG1 = Math.Sign(XLATDECIMAL)
 
-        Dim XSG2, XSG3 As Double
-        Dim XLATFINAL_XSG2, C1_XSG2, C2_XSG2 As Double
+        Dim XSG2 As Double
+        Dim XLATFINAL_XSG2 As Double
         Dim XLATG_XSG2, XLATM_XSG2, XLATS_XSG2 As Double
 
         ' Unpacks DD.MMSS. 5.02295 gives 5 deg, then 2.295 gives 2', then 29.5". That returns
         ' 5.040972 deg with the sign restored below.
         XLATFINAL_XSG2 = XLATDECIMAL * SINAL_XSG1
-        C1_XSG2 = Int(XLATFINAL_XSG2)
-        XSG2 = (XLATFINAL_XSG2 - C1_XSG2) * 100.0#
-        C2_XSG2 = Int(XSG2)
-        XSG3 = (XSG2 - C2_XSG2) * 100.0#
-
-        XLATG_XSG2 = C1_XSG2
-        XLATM_XSG2 = C2_XSG2
-        XLATS_XSG2 = XSG3
+        XLATG_XSG2 = Int(XLATFINAL_XSG2)
+        XSG2 = (XLATFINAL_XSG2 - XLATG_XSG2) * 100.0#
+        XLATM_XSG2 = Int(XSG2)
+        XLATS_XSG2 = (XSG2 - XLATM_XSG2) * 100.0#
 
         ' For longitude
         Dim SINAL_YSG1 As Double
         SINAL_YSG1 = Math.Sign(XLONDECIMAL)
 
-        Dim YSG2, YSG3 As Double
-        Dim XLONGFINAL_YSG2, C1_YSG2, C2_YSG2 As Double
+        Dim YSG2 As Double
+        Dim XLONGFINAL_YSG2 As Double
         Dim XLONGG_YSG2, XLONGM_YSG2, XLONGS_YSG2 As Double
 
         XLONGFINAL_YSG2 = XLONDECIMAL * SINAL_YSG1
-        C1_YSG2 = Int(XLONGFINAL_YSG2)
-        YSG2 = (XLONGFINAL_YSG2 - C1_YSG2) * 100.0#
-        C2_YSG2 = Int(YSG2)
-        YSG3 = (YSG2 - C2_YSG2) * 100.0#
-
-        XLONGG_YSG2 = C1_YSG2
-        XLONGM_YSG2 = C2_YSG2
-        XLONGS_YSG2 = YSG3
+        XLONGG_YSG2 = Int(XLONGFINAL_YSG2)
+        YSG2 = (XLONGFINAL_YSG2 - XLONGG_YSG2) * 100.0#
+        XLONGM_YSG2 = Int(YSG2)
+        XLONGS_YSG2 = (YSG2 - XLONGM_YSG2) * 100.0#
 
         Dim XLATITUDEDEC, XLONGITUDEDEC As Double
         XLATITUDEDEC = (XLATG_XSG2 + (XLATM_XSG2 / 60.0#) + (XLATS_XSG2 / 3600.0#)) * SINAL_XSG1
@@ -859,22 +813,18 @@ Partial Public Class FormCONVUTMGEO
         Dim XControlCM As Integer
         XControlCM = Int(XLONGITUDEDEC / 6.0#) * 6 + 3
 
-        Dim Q_999656 As Double
-        Q_999656 = 0.9996
+        Dim ScaleFactorK0 As Double
+        ScaleFactorK0 = 0.9996
 
-        Dim ZLongitude_Conv_SecDec_XLC_YLC As Double
-        ZLongitude_Conv_SecDec_XLC_YLC = XLONGITUDEDEC - XControlCM
+        Dim LongitudeDeltaFromCentralMerid As Double
+        LongitudeDeltaFromCentralMerid = XLONGITUDEDEC - XControlCM
 
         'Start the fator de escala
-        Dim TempVarK_M0, TempVarK_K1 As Double
         Dim K_RES As Double
-
-        TempVarK_M0 = Math.Cos(RADIANOS(XLATITUDEDEC))
-        TempVarK_K1 = ZLongitude_Conv_SecDec_XLC_YLC
 
         ' On the reference meridian K = 0.9996. At 3 deg offset on the equator it is 0.9996 /
         ' 0.998629 = about 1.000973.
-        K_RES = Q_999656 / Math.Sqrt(1.0# - ((TempVarK_M0 * Math.Sin(RADIANOS(TempVarK_K1))) ^ 2))
+        K_RES = ScaleFactorK0 / Math.Sqrt(1.0# - ((Math.Cos(RADIANOS(XLATITUDEDEC)) * Math.Sin(RADIANOS(LongitudeDeltaFromCentralMerid))) ^ 2))
 
         ' *CONVERGENCIA MERIDIANA
         Dim XANGULO_CM As Double
@@ -1096,13 +1046,10 @@ Partial Public Class FormCONVUTMGEO
         AngGMS = AngGMS * SIGN      ' Multiply Geo and Sign
         PI = 4.0 * Math.Atan(1.0) ' make a Pi's calculation
 
-        Dim TEMP_XXG80 As Double
-
-        TEMP_XXG80 = AngGMS
-        deg = Fix(TEMP_XXG80)
+        deg = Fix(AngGMS)
         ' Rounding to 14 places absorbs binary error. 5.3 - 5 is slightly under 0.3, so without it
         ' 5.30 would unpack as 29' 59.999...".
-        temp = Math.Round((TEMP_XXG80 - deg) * 100.0#, 14)
+        temp = Math.Round((AngGMS - deg) * 100.0#, 14)
         min = Fix(temp)
         sec = (temp - min) * 100.0#
 
@@ -1113,23 +1060,15 @@ Partial Public Class FormCONVUTMGEO
         'Purpose: Inverse hyberbolic tangent
         'Input:   The value
         'Return:  The Result
-        'Initialize
-        Dim TName As Double
         ' 1/2 * ln((1+x)/(1-x)), which is 0 for x = 0.
-        TName = Math.Log((1.0# + value) / (1.0# - value)) / 2.0#
-
-        ATanH = TName
+        ATanH = Math.Log((1.0# + value) / (1.0# - value)) / 2.0#
     End Function
     Function ASinH(ByVal value As Double) As Double
         'Purpose: Inverse hyberbolic sine / SINH^-1(value)
         'Input:   The value (x) / SINH^-1(x)
         'Return:  The Result
-        'Initialize
-        Dim ASinHName As Double
         ' ln(x + sqrt(x^2 + 1)), defined for every real x.
-        ASinHName = Math.Log(value + Math.Sqrt(value * value + 1.0#))
-
-        ASinH = ASinHName
+        ASinH = Math.Log(value + Math.Sqrt(value * value + 1.0#))
     End Function
 
     Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox7.SelectedIndexChanged
