@@ -484,19 +484,19 @@ Partial Public Class FormCONVUTMGEO
         ComboBox5.Text = ComboBox3.Text
 
         VVLONDEC = XLAT
-        VVLONGMS1 = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & Chr(34) & " " & VVEW
+        VVLONGMS1 = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & ControlChars.Quote & " " & VVEW
         If VVEW = "W" Then
-            VVLONGMS2 = "-" & TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & Chr(34) & " "
+            VVLONGMS2 = "-" & TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & ControlChars.Quote & " "
         End If
         If VVEW = "E" Then
-            VVLONGMS2 = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & Chr(34) & " "
+            VVLONGMS2 = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & ControlChars.Quote & " "
         End If
 
-        RTCONV.Text = "--------------------" & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "UTM X ......  = " & TXTUTMX.Text & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "LONGITUDE = " & VVLONGMS1 & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "................  = " & VVLONGMS2 & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "................  = " & VVLONDEC.ToString("F10") & Chr(13) & Chr(10)
+        RTCONV.Text = "--------------------" & vbCrLf
+        RTCONV.Text = RTCONV.Text & "UTM X ......  = " & TXTUTMX.Text & vbCrLf
+        RTCONV.Text = RTCONV.Text & "LONGITUDE = " & VVLONGMS1 & vbCrLf
+        RTCONV.Text = RTCONV.Text & "................  = " & VVLONGMS2 & vbCrLf
+        RTCONV.Text = RTCONV.Text & "................  = " & VVLONDEC.ToString("F10") & vbCrLf
 
         XLAT = LATITUDE
         TXTLAG.Text = Math.Abs(Fix(XLAT))
@@ -504,20 +504,20 @@ Partial Public Class FormCONVUTMGEO
         TXTLAS.Text = Format(Math.Abs(((XLAT - Fix(XLAT)) * 60.0# - Fix((XLAT - Fix(XLAT)) * 60)) * 60.0#), "00.000")
         ComboBox6.Text = ComboBox4.Text
         VVLATDEC = XLAT
-        VVLATGMS1 = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & Chr(34) & " " & VVNS
+        VVLATGMS1 = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & ControlChars.Quote & " " & VVNS
         If VVNS = "S" Then
-            VVLATGMS2 = "-" & TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & Chr(34) & " "
+            VVLATGMS2 = "-" & TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & ControlChars.Quote & " "
         End If
         If VVNS = "N" Then
-            VVLATGMS2 = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & Chr(34) & " "
+            VVLATGMS2 = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & ControlChars.Quote & " "
         End If
 
-        RTCONV.Text = RTCONV.Text & "--------------------" & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "UTM Y .... = " & TXTUTMY.Text & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "LATITUDE = " & VVLATGMS1 & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & ".............. = " & VVLATGMS2 & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & ".............. = " & VVLATDEC.ToString("F10") & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "--------------------" & Chr(13) & Chr(10)
+        RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
+        RTCONV.Text = RTCONV.Text & "UTM Y .... = " & TXTUTMY.Text & vbCrLf
+        RTCONV.Text = RTCONV.Text & "LATITUDE = " & VVLATGMS1 & vbCrLf
+        RTCONV.Text = RTCONV.Text & ".............. = " & VVLATGMS2 & vbCrLf
+        RTCONV.Text = RTCONV.Text & ".............. = " & VVLATDEC.ToString("F10") & vbCrLf
+        RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
 
         FLAGCALCULA = False
     End Sub
@@ -716,15 +716,15 @@ Partial Public Class FormCONVUTMGEO
         XUTMX = TXTUTMX.Text
         XUTMY = TXTUTMY.Text
 
-        XGMSTXT = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & Chr(34) & " " & LON
-        RTCONV.Text = "--------------------" & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "LONGITUDE = " & XGMSTXT & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "UTM X  = " & TXTUTMX.Text & Chr(13) & Chr(10)
+        XGMSTXT = TXTLOG.Text & "°" & TXTLOM.Text & "'" & TXTLOS.Text & ControlChars.Quote & " " & LON
+        RTCONV.Text = "--------------------" & vbCrLf
+        RTCONV.Text = RTCONV.Text & "LONGITUDE = " & XGMSTXT & vbCrLf
+        RTCONV.Text = RTCONV.Text & "UTM X  = " & TXTUTMX.Text & vbCrLf
 
-        XGMSTXT = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & Chr(34) & " " & LAT
-        RTCONV.Text = RTCONV.Text & "--------------------" & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "LATITUDE = " & XGMSTXT & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "UTM Y  = " & TXTUTMY.Text & Chr(13) & Chr(10)
+        XGMSTXT = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & ControlChars.Quote & " " & LAT
+        RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
+        RTCONV.Text = RTCONV.Text & "LATITUDE = " & XGMSTXT & vbCrLf
+        RTCONV.Text = RTCONV.Text & "UTM Y  = " & TXTUTMY.Text & vbCrLf
         FLAGCALCULA = False
     End Sub
 
@@ -847,16 +847,16 @@ Partial Public Class FormCONVUTMGEO
         XANGULO_CM_MINUTOS = Math.Abs(Fix((XANGULO_CM - Fix(XANGULO_CM)) * 60.0#))
         XANGULO_CM_SEGUNDOS = Format(Math.Abs(((XANGULO_CM - Fix(XANGULO_CM)) * 60.0# - Fix((XANGULO_CM - Fix(XANGULO_CM)) * 60)) * 60.0#), "00.000")
 
-        VVCM = CONVU_SINAL & XANGULO_CM_GRAUS & "°" & XANGULO_CM_MINUTOS & "'" & XANGULO_CM_SEGUNDOS & Chr(34) & " "
-        RTCONV.Text = RTCONV.Text & "--------------------" & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "Convergência Meridiana = " & VVCM & Chr(13) & Chr(10)
+        VVCM = CONVU_SINAL & XANGULO_CM_GRAUS & "°" & XANGULO_CM_MINUTOS & "'" & XANGULO_CM_SEGUNDOS & ControlChars.Quote & " "
+        RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
+        RTCONV.Text = RTCONV.Text & "Convergência Meridiana = " & VVCM & vbCrLf
 
         ' *FATOR DE ESCALA
         VVFE = Format(K_RES, "#0.00000000")
 
-        RTCONV.Text = RTCONV.Text & "--------------------" & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "Fator de Escala K = " & VVFE & Chr(13) & Chr(10)
-        RTCONV.Text = RTCONV.Text & "--------------------" & Chr(13) & Chr(10)
+        RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
+        RTCONV.Text = RTCONV.Text & "Fator de Escala K = " & VVFE & vbCrLf
+        RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
 
     End Sub
 
